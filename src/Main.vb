@@ -8,6 +8,7 @@ Public Class Main
     Dim intCountDown As Integer = 1
     Dim intFlash As Integer = 5
     Dim InTray As Boolean = False
+    Dim Loaded As Boolean = False
     Private Delegate Sub Main_FormClosingInvolker(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
     Private Delegate Sub MotionDetectedInvolker()
     Private Delegate Sub MotionLEDVisibleInvolker(ByVal LEDName As ToolStripStatusLabel, ByVal State As Boolean)
@@ -15,6 +16,11 @@ Public Class Main
 #Region " Form Load "
 
     Private Sub Main_Load(sender As Object, e As EventArgs) Handles Me.Load
+
+        ' Mono raises Load again each time it re-creates the window (ShowInTaskbar does), so the
+        ' start runs once, as on Windows.
+        If Loaded Then Exit Sub
+        Loaded = True
 
         'Process command line arguments.
         CmdArgs()
@@ -52,8 +58,10 @@ Public Class Main
             ConnectPort(cboPorts.Text)
         End If
 
+        ' Posted, so that the window goes to the tray once it has been shown: Mono never finishes
+        ' re-creating a window (ShowInTaskbar) that is minimized before it was first shown.
         If chkMinToTray.Checked = True Then
-            TrayToggle("IN")
+            Me.BeginInvoke(Sub() TrayToggle("IN"))
         End If
 
         ' Needed at load because CheckedChanged does not fire when a saved value matches the
@@ -505,8 +513,9 @@ Public Class Main
     Private Sub Main_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
         ' Only with Minimize to Tray checked: minimizing moves the window to the tray, and
-        ' restoring to Normal brings it back.
-        If chkMinToTray.Checked Then
+        ' restoring to Normal brings it back. A hidden window is left in the tray, since Mono
+        ' resizes it to Normal when it re-creates it.
+        If chkMinToTray.Checked And Me.Visible Then
             Select Case Me.WindowState
 
                 Case FormWindowState.Minimized

@@ -3,7 +3,8 @@
  * has no modem lines, so Mono's SerialPort fails to open it with DtrEnable set.
  * Loaded with LD_PRELOAD, this library answers the modem-line ioctls where the
  * device itself refuses them: DTR and RTS are kept as they are set, and DSR is
- * read from the file named by USBEYE_DSR_FILE ("1" means motion). */
+ * read from the file named by USBEYE_DSR_FILE ("1" means motion). Without that
+ * file the sensor is unplugged: reading the lines fails with EIO. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
@@ -18,9 +19,10 @@ static int dsr_held(void)
 {
     const char *path = getenv("USBEYE_DSR_FILE");
     FILE *f = path ? fopen(path, "r") : NULL;
-    int c = f ? fgetc(f) : EOF;
-    if (f)
-        fclose(f);
+    if (!f)
+        return -1;
+    int c = fgetc(f);
+    fclose(f);
     return c == '1';
 }
 
@@ -40,9 +42,15 @@ int ioctl(int fd, unsigned long request, ...)
 
     int *bits = arg;
     switch (request) {
-    case TIOCMGET:
-        *bits = lines_set | (dsr_held() ? TIOCM_DSR : 0);
+    case TIOCMGET: {
+        int dsr = dsr_held();
+        if (dsr < 0) {
+            errno = EIO;
+            return -1;
+        }
+        *bits = lines_set | (dsr ? TIOCM_DSR : 0);
         return 0;
+    }
     case TIOCMSET:
         lines_set = *bits & (TIOCM_DTR | TIOCM_RTS);
         return 0;

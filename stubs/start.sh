@@ -11,8 +11,8 @@ root="$(dirname "$stubs")"
 exe="$root/src/bin/Debug/net48/USBEye.exe"
 
 mkdir -p "$stubs/bin"
-[ -f "$stubs/bin/libuser32.so" ] || cc -shared -fPIC -O2 -o "$stubs/bin/libuser32.so" "$stubs/user32.c"
-[ -f "$stubs/bin/libsensorport.so" ] || cc -shared -fPIC -O2 -o "$stubs/bin/libsensorport.so" "$stubs/sensorport.c" -ldl
+[ "$stubs/bin/libuser32.so" -nt "$stubs/user32.c" ] || cc -shared -fPIC -O2 -o "$stubs/bin/libuser32.so" "$stubs/user32.c"
+[ "$stubs/bin/libsensorport.so" -nt "$stubs/sensorport.c" ] || cc -shared -fPIC -O2 -o "$stubs/bin/libsensorport.so" "$stubs/sensorport.c" -ldl
 [ -f "$exe" ] || dotnet build "$root/src/USBEye.vbproj" >&2
 
 export USBEYE_DSR_FILE="${USBEYE_DSR_FILE:-$stubs/bin/dsr}"

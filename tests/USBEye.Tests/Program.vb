@@ -1,0 +1,177 @@
+Imports System.IO.Ports
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' Runs USBEye as its Sub Main does, through My.Application.Run with a command line, on a thread
+''' of its own, and hands the Main form to a test's steps once the start has finished. The steps
+''' run on the form's thread, inside the program's message loop; the program ends when they do.
+''' The stand-ins come from stubs/start.sh: the sensor port /dev/ttyACM0 with its DSR line in
+''' USBEYE_DSR_FILE, libuser32.so for FlashWindow, and the sound file USBEYE_SOUND_FILE.
+''' </summary>
+Friend Module Program
+
+    Public Const SensorPortName As String = "/dev/ttyACM0"
+    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+
+    ''' <summary>Starts from the default options, with the changes a test makes to them.</summary>
+    Public Sub ResetOptions(Optional change As Action(Of USBEye.My.MySettings) = Nothing)
+        USBEye.My.MySettings.Default.Reset()
+        If change IsNot Nothing Then change(USBEye.My.MySettings.Default)
+        SetDsr(False)
+    End Sub
+
+    ''' <summary>The text of the message box that the start showed, answered OK.</summary>
+    Public StartMessage As String
+
+    Public Sub RunProgram(args As String(), steps As Action(Of Main))
+        Dim failure As Exception = Nothing
+        StartMessage = Nothing
+        Dim shown As Main = Nothing
+        Dim ui As New Threading.Thread(
+            Sub()
+                Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = If(failure, e.Exception)
+                AddHandler Application.ThreadException, onError
+                Dim started As New Timer With {.Interval = 300}
+                AddHandler started.Tick,
+                    Sub()
+                        Dim box = AnswerOpenBox("OK")
+                        If box IsNot Nothing Then
+                            StartMessage = box
+                            Return
+                        End If
+                        started.Stop()
+                        Dim form As Main = USBEye.My.MyProject.Forms.Main
+                        shown = form
+                        Try
+                            steps(form)
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                            If open IsNot form Then open.Close()
+                        Next
+                        If Not form.IsDisposed Then form.Close()
+                    End Sub
+                started.Start()
+                USBEye.My.MyProject.Application.Run(args)
+                ' Mono's NotifyIcon does not join the form's components, so it is disposed here as
+                ' Windows disposes it with the form; left to its finalizer, it hangs the X connection.
+                If shown IsNot Nothing Then shown.NotifyIcon1.Dispose()
+                RemoveHandler Application.ThreadException, onError
+            End Sub)
+        ui.SetApartmentState(Threading.ApartmentState.STA)
+        ui.Start()
+        If Not ui.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("USBEye did not end")
+        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Lets the program handle its messages for a while.</summary>
+    Public Sub Pump(Optional milliseconds As Integer = 300)
+        Dim untilTime = DateTime.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While DateTime.Now < untilTime
+    End Sub
+
+    ''' <summary>Handles messages until the condition holds, for ten seconds at most.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean)) As Boolean
+        Dim untilTime = DateTime.Now.AddSeconds(10)
+        Do Until condition()
+            If DateTime.Now > untilTime Then Return False
+            Pump(50)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>One interval of a timer elapses.</summary>
+    Public Sub Tick(timer As Timer)
+        GetType(Timer).GetMethod("OnTick", AnyMember).Invoke(timer, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers the open message box, if any, with the named button and returns its text.</summary>
+    Public Function AnswerOpenBox(button As String) As String
+        Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+        If box Is Nothing Then Return Nothing
+        box.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick()
+        Return CStr(box.GetType().GetField("msgbox_text", AnyMember).GetValue(box))
+    End Function
+
+    ''' <summary>
+    ''' Does what may show a message box, answers the box with the named button (after the test's
+    ''' own reply, if any) and returns its text (Nothing when no box came).
+    ''' </summary>
+    Public Function AnswerMessageBox(action As Action, button As String, Optional reply As Action = Nothing) As String
+        Dim text As String = Nothing
+        Dim watcher As New Timer With {.Interval = 100}
+        AddHandler watcher.Tick,
+            Sub()
+                If Not Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = "MessageBoxForm") Then Return
+                watcher.Stop()
+                If reply IsNot Nothing Then reply()
+                text = AnswerOpenBox(button)
+            End Sub
+        watcher.Start()
+        action()
+        watcher.Stop()
+        Return text
+    End Function
+
+    ''' <summary>The sensor sets its DSR line.</summary>
+    Public Sub SetDsr(held As Boolean)
+        File.WriteAllText(Environment.GetEnvironmentVariable("USBEYE_DSR_FILE"), If(held, "1", "0"))
+    End Sub
+
+    ''' <summary>
+    ''' Mono never raises SerialPort.PinChanged on Linux; this does what the serial driver does on
+    ''' Windows when the DSR line changes. It raises the event on the program's own thread, not on
+    ''' one of the driver's: Mono's tray icon, which the handler sets, breaks when it is set from
+    ''' another thread.
+    ''' </summary>
+    Public Sub RaiseDsrChanged(port As SerialPort, held As Boolean)
+        SetDsr(held)
+        Dim args = Activator.CreateInstance(GetType(SerialPinChangedEventArgs), AnyMember, Nothing, {SerialPinChange.DsrChanged}, Nothing)
+        GetType(SerialPort).GetMethod("OnDataReceived", AnyMember, Nothing, {GetType(SerialPinChangedEventArgs)}, Nothing).Invoke(port, {args})
+    End Sub
+
+    ''' <summary>The bytes that reached the sound device so far.</summary>
+    Public Function SoundBytes() As Long
+        ' The ALSA file plugin writes when the program lets go of the device.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        Dim sound As New FileInfo(Environment.GetEnvironmentVariable("USBEYE_SOUND_FILE"))
+        Return If(sound.Exists, sound.Length, 0)
+    End Function
+
+    <DllImport("libc")>
+    Private Function dup(fd As Integer) As Integer
+    End Function
+
+    <DllImport("libc")>
+    Private Function dup2(fd As Integer, fd2 As Integer) As Integer
+    End Function
+
+    ''' <summary>Counts the FlashWindow calls that the stand-in reports on standard error.</summary>
+    Public Function CountFlashes(action As Action) As Integer
+        Dim log = Path.GetTempFileName()
+        Dim saved = dup(2)
+        Using capture As New FileStream(log, FileMode.Create)
+            dup2(capture.SafeFileHandle.DangerousGetHandle().ToInt32(), 2)
+            Try
+                action()
+            Finally
+                dup2(saved, 2)
+            End Try
+        End Using
+        Return File.ReadAllLines(log).Count(Function(line) line.StartsWith("FlashWindow"))
+    End Function
+
+    Public Function IconColor(icon As Icon) As Color
+        Using image = icon.ToBitmap()
+            Return image.GetPixel(0, 0)
+        End Using
+    End Function
+
+End Module

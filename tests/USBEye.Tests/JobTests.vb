@@ -152,7 +152,9 @@ Public Class JobTests
                      End Sub)
         RunProgram({"/test"}, Sub(f)
                                   f.btnSimMotion.PerformClick()
-                                  Assert.Equal("Door " & DateTime.Now.ToString("ddd h:mm tt"), f.ToolStripStatusLabel1.Text)
+                                  Dim time = DateTime.Now.ToString("ddd h:mm tt")
+                                  Assert.Equal("Door " & time, f.ToolStripStatusLabel1.Text)
+                                  Assert.True(WaitFor(Function() Application.OpenForms.Cast(Of Form)().Any(Function(o) o.Text = "Door" & vbNewLine & time)))
                                   Assert.True(f.timerStatus.Enabled)
                                   Tick(f.timerStatus)
                                   Assert.Equal(" ", f.ToolStripStatusLabel1.Text)
@@ -196,34 +198,199 @@ Public Class JobTests
                          s.Audio = True
                      End Sub)
         RunProgram({"/test"}, Sub(f)
-                                  Dim before = SoundBytes()
+                                  ClearSound()
                                   f.btnSimMotion.PerformClick()
-                                  Assert.True(WaitFor(Function() SoundBytes() > before))
+                                  Assert.True(WaitFor(Function() LastSound().Length > 0))
 
                                   f.chkAudioCustomWav.Checked = True
+                                  ' Browse: the file dialog is answered as a user would, with the file's name and Open.
                                   Dim browse As New Timer With {.Interval = 200}
-                                  AddHandler browse.Tick, Sub()
-                                                              browse.Stop()
-                                                              For Each o As Form In Application.OpenForms
-                                                                  Console.WriteLine("FORM " & o.GetType().FullName & " " & o.Text)
-                                                                  For Each c As Control In o.Controls
-                                                                      Console.WriteLine("  " & c.GetType().Name & " " & c.Name & " '" & c.Text & "'")
-                                                                  Next
-                                                              Next
-                                                          End Sub
+                                  AddHandler browse.Tick,
+                                      Sub()
+                                          Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Text = "Open")
+                                          If dialog Is Nothing Then Return
+                                          browse.Stop()
+                                          dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = wav
+                                          dialog.Controls.OfType(Of Button)().First(Function(c) c.Text = "Open").PerformClick()
+                                      End Sub
                                   browse.Start()
                                   f.btnCustomWav.PerformClick()
-                                  before = SoundBytes()
+                                  Assert.Equal(wav, f.txtCustomWav.Text)
+                                  ClearSound()
                                   f.btnSimMotion.PerformClick()
-                                  Assert.True(WaitFor(Function() SoundBytes() > before))
-                                  Console.WriteLine("GREW " & (SoundBytes() - before))
+                                  Assert.True(WaitFor(Function() LastSound().Length > 0))
+                                  Dim played = LastSound()
+                                  Assert.Equal(samples.Take(played.Length), played)
 
                                   f.btnMute.PerformClick()
                                   Assert.True(f.MuteToolStripMenuItem.Checked)
-                                  before = SoundBytes()
+                                  ClearSound()
                                   f.btnSimMotion.PerformClick()
                                   Pump(1000)
-                                  Assert.Equal(before, SoundBytes())
+                                  Assert.Empty(LastSound())
+                              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Flash_FlashesFiveTimesOnEachMotion()
+        ResetOptions(Sub(s) s.MinToTray = False)
+        RunProgram({"/test"}, Sub(f)
+                                  For motion = 1 To 2
+                                      Assert.Equal(5, CountFlashes(
+                                          Sub()
+                                              f.btnSimMotion.PerformClick()
+                                              f.timerFlash.Stop()
+                                              For interval = 1 To 5
+                                                  Tick(f.timerFlash)
+                                              Next
+                                          End Sub))
+                                  Next
+                                  f.chkFlashTaskbar.Checked = False
+                                  Assert.Equal(0, CountFlashes(Sub() f.btnSimMotion.PerformClick()))
+                              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Run_StartsTheCommandOrSaysItIsMissing()
+        Dim marker = Path.Combine(Path.GetTempPath(), "usbeye-ran")
+        Dim command = Path.Combine(Path.GetTempPath(), "usbeye-command.sh")
+        File.WriteAllText(command, "#!/bin/sh" & vbLf & "touch " & marker & vbLf)
+        Process.Start("chmod", "+x " & command).WaitForExit()
+        File.Delete(marker)
+        ResetOptions(Sub(s)
+                         s.MinToTray = False
+                         s.Run = True
+                         s.HideCmd = True
+                         s.Command = command
+                     End Sub)
+        RunProgram({"/test"}, Sub(f)
+                                  f.btnSimMotion.PerformClick()
+                                  Assert.True(WaitFor(Function() File.Exists(marker)))
+
+                                  f.txtRunCmd.Text = command & " now"
+                                  Assert.Equal("Run Command:  File not found!", AnswerMessageBox(Sub() f.btnSimMotion.PerformClick(), "OK"))
+                              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EnableBoxes_GreyOutTheirGroups()
+        ResetOptions(Sub(s)
+                         s.MinToTray = False
+                         s.Notifications = False
+                     End Sub)
+        RunProgram({}, Sub(f)
+                           Dim groups = {f.grpAudio, f.grpNotifications, f.grpRun}
+                           Dim boxes = {f.chkAudioEnable, f.chkNotificationsEnable, f.chkRunEnable}
+                           For Each enabled In {False, True}
+                               For i = 0 To 2
+                                   boxes(i).Checked = enabled
+                                   Assert.True(boxes(i).Enabled)
+                                   For Each other As Control In groups(i).Controls
+                                       If other IsNot boxes(i) Then Assert.Equal(enabled, other.Enabled)
+                                   Next
+                               Next
+                           Next
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Tray_HidesAndShowsTheWindowAndKeepsTheOptions()
+        ResetOptions(Sub(s)
+                         s.AutoConnect = True
+                         s.SensorPort = SensorPortName
+                     End Sub)
+        RunProgram({}, Sub(f)
+                           Assert.True(WaitFor(Function() Not f.Visible))
+                           Assert.True(f.SensorPort.IsOpen)
+                           Assert.Equal({"Show USBEye", "", "Disconnect", "Pause", "Mute", "", "About", "Test", "", "Exit"},
+                                        f.ContextMenuStrip1.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
+                           For round = 1 To 2
+                               f.HideUSBEyeToolStripMenuItem.PerformClick()
+                               Assert.True(WaitFor(Function() f.Visible))
+                               Assert.Equal("Hide USBEye", f.HideUSBEyeToolStripMenuItem.Text)
+                               f.chkFlashTaskbar.Checked = False
+                               f.txtMessage.Text = "Round " & round
+                               f.HideUSBEyeToolStripMenuItem.PerformClick()
+                               Assert.True(WaitFor(Function() Not f.Visible))
+
+                               GetType(NotifyIcon).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                                   Invoke(f.NotifyIcon1, {New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)})
+                               Assert.True(WaitFor(Function() f.Visible))
+                               f.WindowState = FormWindowState.Minimized
+                               Assert.True(WaitFor(Function() Not f.Visible))
+                               Assert.Equal("Show USBEye", f.HideUSBEyeToolStripMenuItem.Text)
+                           Next
+                           Pump()
+                           Assert.True(f.chkMinToTray.Checked)
+                           Assert.False(f.chkFlashTaskbar.Checked)
+                           Assert.Equal("Round 2", f.txtMessage.Text)
+                           Assert.True(f.SensorPort.IsOpen)
+                           Assert.Equal("Disconnect", f.btnConnect.Text)
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub About_OpensTheAboutWindow()
+        ResetOptions()
+        RunProgram({}, Sub(f)
+                           f.AboutToolStripMenuItem.PerformClick()
+                           Dim about As frmAbout = Nothing
+                           Assert.True(WaitFor(Function()
+                                                   about = Application.OpenForms.OfType(Of frmAbout)().FirstOrDefault()
+                                                   Return about IsNot Nothing AndAlso about.Visible
+                                               End Function))
+                           Assert.Equal("USBEye", about.lblProductName.Text)
+                           Assert.StartsWith("Version 1.0.0", about.lblVersion.Text)
+                           about.btnOK.PerformClick()
+                           Assert.True(WaitFor(Function() about.IsDisposed))
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Exit_SavesEveryOptionForTheNextStart()
+        ResetOptions(Sub(s) s.MinToTray = False)
+        RunProgram({}, Sub(f)
+                           f.cboPorts.SelectedItem = SensorPortName
+                           f.chkMinToTray.Checked = False
+                           f.chkFlashTaskbar.Checked = False
+                           f.chkNotificationsEnable.Checked = False
+                           f.txtMessage.Text = "Garden"
+                           f.numDelay.Value = 60
+                           f.chkAudioEnable.Checked = True
+                           f.chkAudioCustomWav.Checked = True
+                           f.txtCustomWav.Text = "/tmp/bell.wav"
+                           f.chkRunEnable.Checked = True
+                           f.txtRunCmd.Text = "/bin/true"
+                           f.chkHideCmd.Checked = True
+                           f.ExitToolStripMenuItem.PerformClick()
+                       End Sub)
+        USBEye.My.MySettings.Default.Reload()
+        RunProgram({}, Sub(f)
+                           Assert.Equal(SensorPortName, f.cboPorts.SelectedItem)
+                           Assert.False(f.chkMinToTray.Checked)
+                           Assert.False(f.chkFlashTaskbar.Checked)
+                           Assert.False(f.chkNotificationsEnable.Checked)
+                           Assert.False(f.chkAutoConnect.Checked)
+                           Assert.Equal("Garden", f.txtMessage.Text)
+                           Assert.Equal(60D, f.numDelay.Value)
+                           Assert.True(f.chkAudioEnable.Checked)
+                           Assert.True(f.chkAudioCustomWav.Checked)
+                           Assert.Equal("/tmp/bell.wav", f.txtCustomWav.Text)
+                           Assert.True(f.chkRunEnable.Checked)
+                           Assert.Equal("/bin/true", f.txtRunCmd.Text)
+                           Assert.True(f.chkHideCmd.Checked)
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Simulate_RunsTheAlertsFromButtonAndTrayMenu()
+        ResetOptions(Sub(s) s.MinToTray = False)
+        RunProgram({"/test"}, Sub(f)
+                                  f.btnSimMotion.PerformClick()
+                                  Assert.StartsWith("Motion Detected: ", f.ToolStripStatusLabel1.Text)
+                                  Tick(f.timerStatus)
+                                  f.TestToolStripMenuItem.PerformClick()
+                                  Assert.StartsWith("Motion Detected: ", f.ToolStripStatusLabel1.Text)
                               End Sub)
     End Sub
 

@@ -4,8 +4,8 @@ Imports System.Runtime.ExceptionServices
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' Runs USBEye as its Sub Main does, through My.Application.Run with a command line, on a thread
-''' of its own, and hands the Main form to a test's steps once the start has finished. The steps
+''' Runs USBEye as its Sub Main does, through My.Application.Run with a command line, on the
+''' program's thread, and hands the Main form to a test's steps once the start has finished. The steps
 ''' run on the form's thread, inside the program's message loop; the program ends when they do.
 ''' The stand-ins come from stubs/start.sh: the sensor port /dev/ttyACM0 with its DSR line in
 ''' USBEYE_DSR_FILE, libuser32.so for FlashWindow, and the sound file USBEYE_SOUND_FILE.
@@ -15,10 +15,45 @@ Friend Module Program
     Public Const SensorPortName As String = "/dev/ttyACM0"
     Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
+    ' The program's thread, which runs one piece of work after another, as its Sub Main would. My.Application,
+    ' My.Forms and the settings' save at shutdown all belong to the thread that first uses them.
+    Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly ProgramThread As Threading.Thread = StartProgramThread()
+
+    Private Function StartProgramThread() As Threading.Thread
+        Dim thread As New Threading.Thread(Sub()
+                                               For Each piece In Work.GetConsumingEnumerable()
+                                                   piece()
+                                               Next
+                                           End Sub)
+        thread.IsBackground = True
+        thread.SetApartmentState(Threading.ApartmentState.STA)
+        thread.Start()
+        Return thread
+    End Function
+
+    Private Sub OnProgramThread(piece As Action)
+        Dim failure As Exception = Nothing
+        Dim done As New Threading.ManualResetEventSlim()
+        Work.Add(Sub()
+                     Try
+                         piece()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("USBEye did not end")
+        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
     ''' <summary>Starts from the default options, with the changes a test makes to them.</summary>
     Public Sub ResetOptions(Optional change As Action(Of USBEye.My.MySettings) = Nothing)
-        USBEye.My.MySettings.Default.Reset()
-        If change IsNot Nothing Then change(USBEye.My.MySettings.Default)
+        OnProgramThread(Sub()
+                            USBEye.My.MySettings.Default.Reset()
+                            If change IsNot Nothing Then change(USBEye.My.MySettings.Default)
+                        End Sub)
         SetDsr(False)
     End Sub
 
@@ -28,9 +63,9 @@ Friend Module Program
     Public Sub RunProgram(args As String(), steps As Action(Of Main))
         Dim failure As Exception = Nothing
         StartMessage = Nothing
-        Dim shown As Main = Nothing
-        Dim ui As New Threading.Thread(
+        OnProgramThread(
             Sub()
+                Dim shown As Main = Nothing
                 Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = If(failure, e.Exception)
                 AddHandler Application.ThreadException, onError
                 Dim started As New Timer With {.Interval = 300}
@@ -42,28 +77,24 @@ Friend Module Program
                             Return
                         End If
                         started.Stop()
-                        Dim form As Main = USBEye.My.MyProject.Forms.Main
-                        shown = form
+                        shown = USBEye.My.MyProject.Forms.Main
                         Try
-                            steps(form)
+                            steps(shown)
                         Catch ex As Exception
                             failure = ex
                         End Try
                         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                            If open IsNot form Then open.Close()
+                            If open IsNot shown Then open.Close()
                         Next
-                        If Not form.IsDisposed Then form.Close()
+                        If Not shown.IsDisposed Then shown.Close()
                     End Sub
                 started.Start()
                 USBEye.My.MyProject.Application.Run(args)
+                RemoveHandler Application.ThreadException, onError
                 ' Mono's NotifyIcon does not join the form's components, so it is disposed here as
                 ' Windows disposes it with the form; left to its finalizer, it hangs the X connection.
                 If shown IsNot Nothing Then shown.NotifyIcon1.Dispose()
-                RemoveHandler Application.ThreadException, onError
             End Sub)
-        ui.SetApartmentState(Threading.ApartmentState.STA)
-        ui.Start()
-        If Not ui.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("USBEye did not end")
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -136,14 +167,20 @@ Friend Module Program
         GetType(SerialPort).GetMethod("OnDataReceived", AnyMember, Nothing, {GetType(SerialPinChangedEventArgs)}, Nothing).Invoke(port, {args})
     End Sub
 
-    ''' <summary>The bytes that reached the sound device so far.</summary>
-    Public Function SoundBytes() As Long
-        ' The ALSA file plugin writes when the program lets go of the device.
+    ''' <summary>
+    ''' The samples of the last sound played. The ALSA file plugin truncates the file when a sound
+    ''' starts, and writes it when the program lets go of the device.
+    ''' </summary>
+    Public Function LastSound() As Byte()
         GC.Collect()
         GC.WaitForPendingFinalizers()
-        Dim sound As New FileInfo(Environment.GetEnvironmentVariable("USBEYE_SOUND_FILE"))
-        Return If(sound.Exists, sound.Length, 0)
+        Dim sound = Environment.GetEnvironmentVariable("USBEYE_SOUND_FILE")
+        Return If(File.Exists(sound), File.ReadAllBytes(sound), {})
     End Function
+
+    Public Sub ClearSound()
+        File.Delete(Environment.GetEnvironmentVariable("USBEYE_SOUND_FILE"))
+    End Sub
 
     <DllImport("libc")>
     Private Function dup(fd As Integer) As Integer

@@ -175,8 +175,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub Sound_PlaysTheBeepOrTheCustomWavUnlessMuted()
-        ' One second of a tone, 8-bit mono at 8000 samples a second, as a WAV file.
-        Dim samples = Enumerable.Range(0, 8000).Select(Function(i) CByte(If(i Mod 16 < 8, 64, 192))).ToArray()
+        ' Two seconds of a tone, 8-bit mono at 8000 samples a second, as a WAV file.
+        Dim samples = Enumerable.Range(0, 16000).Select(Function(i) CByte(If(i Mod 16 < 8, 64, 192))).ToArray()
         Dim wav = Path.Combine(Path.GetTempPath(), "usbeye-test.wav")
         Using writer As New BinaryWriter(File.Create(wav))
             writer.Write(Text.Encoding.ASCII.GetBytes("RIFF"))
@@ -200,7 +200,7 @@ Public Class JobTests
         RunProgram({"/test"}, Sub(f)
                                   ClearSound()
                                   f.btnSimMotion.PerformClick()
-                                  Assert.True(WaitFor(Function() LastSound().Length > 0))
+                                  Assert.True(WaitFor(Function() LastSound() IsNot Nothing))
 
                                   f.chkAudioCustomWav.Checked = True
                                   ' Browse: the file dialog is answered as a user would, with the file's name and Open.
@@ -218,8 +218,11 @@ Public Class JobTests
                                   Assert.Equal(wav, f.txtCustomWav.Text)
                                   ClearSound()
                                   f.btnSimMotion.PerformClick()
-                                  Assert.True(WaitFor(Function() LastSound().Length > 0))
-                                  Dim played = LastSound()
+                                  Dim played As Byte() = Nothing
+                                  Assert.True(WaitFor(Function()
+                                                          played = LastSound()
+                                                          Return played IsNot Nothing AndAlso played.Length > 0
+                                                      End Function))
                                   Assert.Equal(samples.Take(played.Length), played)
 
                                   f.btnMute.PerformClick()
@@ -227,7 +230,7 @@ Public Class JobTests
                                   ClearSound()
                                   f.btnSimMotion.PerformClick()
                                   Pump(1000)
-                                  Assert.Empty(LastSound())
+                                  Assert.Null(LastSound())
                               End Sub)
     End Sub
 

@@ -163,19 +163,21 @@ Friend Module Program
     ''' </summary>
     Public Sub RaiseDsrChanged(port As SerialPort, held As Boolean)
         SetDsr(held)
+        RaisePinChanged(port)
+    End Sub
+
+    Public Sub RaisePinChanged(port As SerialPort)
         Dim args = Activator.CreateInstance(GetType(SerialPinChangedEventArgs), AnyMember, Nothing, {SerialPinChange.DsrChanged}, Nothing)
         GetType(SerialPort).GetMethod("OnDataReceived", AnyMember, Nothing, {GetType(SerialPinChangedEventArgs)}, Nothing).Invoke(port, {args})
     End Sub
 
     ''' <summary>
-    ''' The samples of the last sound played. The ALSA file plugin truncates the file when a sound
-    ''' starts, and writes it when the program lets go of the device.
+    ''' The samples of the sound being played. The ALSA file plugin makes the file anew when the
+    ''' program opens the sound device, and writes the samples half a second behind the sound.
     ''' </summary>
     Public Function LastSound() As Byte()
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         Dim sound = Environment.GetEnvironmentVariable("USBEYE_SOUND_FILE")
-        Return If(File.Exists(sound), File.ReadAllBytes(sound), {})
+        Return If(File.Exists(sound), File.ReadAllBytes(sound), Nothing)
     End Function
 
     Public Sub ClearSound()

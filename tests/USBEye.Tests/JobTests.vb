@@ -242,10 +242,7 @@ Public Class JobTests
                                       Assert.Equal(5, CountFlashes(
                                           Sub()
                                               f.btnSimMotion.PerformClick()
-                                              f.timerFlash.Stop()
-                                              For interval = 1 To 5
-                                                  Tick(f.timerFlash)
-                                              Next
+                                              Assert.True(WaitFor(Function() Not f.timerFlash.Enabled))
                                           End Sub))
                                   Next
                                   f.chkFlashTaskbar.Checked = False

@@ -25,6 +25,7 @@ export LD_PRELOAD="$stubs/bin/libsensorport.so"
 export MONO_IOMAP=all
 
 if [ ! -e /dev/ttyACM0 ]; then
+    rm -f /dev/ttyACM0
     socat pty,raw,echo=0,link=/dev/ttyACM0 pty,raw,echo=0,link="$stubs/bin/sensor" &
     socat_pid=$!
     trap 'kill $socat_pid 2>/dev/null' EXIT

@@ -2,12 +2,6 @@
 <Collection("USBEye")>
 Public Class JobTests
 
-    Private Shared Sub ConnectSensor(f As Main)
-        f.cboPorts.SelectedItem = SensorPortName
-        f.btnConnect.PerformClick()
-        Assert.True(f.SensorPort.IsOpen)
-    End Sub
-
     ''' <summary>Lets the calibration delay run out, one timer interval at a time.</summary>
     Private Shared Sub EndCalibration(f As Main)
         f.timerDelay.Stop()

@@ -98,6 +98,13 @@ Friend Module Program
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
+    ''' <summary>Chooses the stand-in sensor's port and connects to it.</summary>
+    Public Sub ConnectSensor(f As Main)
+        f.cboPorts.SelectedItem = SensorPortName
+        f.btnConnect.PerformClick()
+        Assert.True(f.SensorPort.IsOpen)
+    End Sub
+
     ''' <summary>Lets the program handle its messages for a while.</summary>
     Public Sub Pump(Optional milliseconds As Integer = 300)
         Dim untilTime = DateTime.Now.AddMilliseconds(milliseconds)

@@ -69,8 +69,7 @@ Public Class RuleTests
         ResetOptions(Sub(s) s.MinToTray = False)
         RunProgram({},
             Sub(f)
-                f.cboPorts.SelectedItem = SensorPortName
-                f.btnConnect.PerformClick()
+                ConnectSensor(f)
                 f.timerDelay.Stop()
                 For elapsed = 1 To 3
                     Tick(f.timerDelay)
@@ -89,15 +88,10 @@ Public Class RuleTests
 
     <Fact>
     Public Sub Disconnect_ClearsTheMotionLedAndTrayIcon()
-        ResetOptions(
-            Sub(s)
-                s.MinToTray = False
-                s.Delay = 15
-            End Sub)
+        ResetOptions(Sub(s) s.MinToTray = False)
         RunProgram({},
             Sub(f)
-                f.cboPorts.SelectedItem = SensorPortName
-                f.btnConnect.PerformClick()
+                ConnectSensor(f)
                 RaiseDsrChanged(f.SensorPort, True)
                 Assert.Equal(Color.Red.ToArgb(), IconColor(f.NotifyIcon1.Icon).ToArgb())
                 f.btnConnect.PerformClick()
@@ -112,8 +106,7 @@ Public Class RuleTests
         Dim dsrFile = Environment.GetEnvironmentVariable("USBEYE_DSR_FILE")
         RunProgram({},
             Sub(f)
-                f.cboPorts.SelectedItem = SensorPortName
-                f.btnConnect.PerformClick()
+                ConnectSensor(f)
                 File.Delete(dsrFile)
                 Dim message = AnswerMessageBox(Sub() RaisePinChanged(f.SensorPort), "Retry", Sub() SetDsr(True))
                 Assert.StartsWith("Error: ", message)

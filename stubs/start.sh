@@ -13,7 +13,6 @@ exe="$root/src/bin/Debug/net48/USBEye.exe"
 mkdir -p "$stubs/bin"
 [ "$stubs/bin/libuser32.so" -nt "$stubs/user32.c" ] || cc -shared -fPIC -O2 -o "$stubs/bin/libuser32.so" "$stubs/user32.c"
 [ "$stubs/bin/libsensorport.so" -nt "$stubs/sensorport.c" ] || cc -shared -fPIC -O2 -o "$stubs/bin/libsensorport.so" "$stubs/sensorport.c" -ldl
-[ -f "$exe" ] || dotnet build "$root/src/USBEye.vbproj" >&2
 
 export USBEYE_DSR_FILE="${USBEYE_DSR_FILE:-$stubs/bin/dsr}"
 export USBEYE_SOUND_FILE="${USBEYE_SOUND_FILE:-$stubs/bin/sound.raw}"
@@ -36,5 +35,6 @@ if [ "${1:-}" = "--" ]; then
     shift
     "$@"
 else
+    [ -f "$exe" ] || dotnet build "$root/src/USBEye.vbproj" >&2
     mono "$exe" "$@"
 fi

@@ -12,5 +12,4 @@ if [ -z "${DISPLAY:-}" ]; then
     trayer --edge bottom >/dev/null 2>&1 &
     sleep 1
 fi
-dotnet build "$root/src/USBEye.vbproj"
 bash "$root/stubs/start.sh" -- dotnet test "$root/tests/USBEye.Tests" "$@"

@@ -362,7 +362,12 @@ Public Class Main
 
             'Open the Serial Port
             SensorPort.PortName = MyComPort
-            SensorPort.Open()
+            ' A port that another program holds is refused: Windows denies access, Mono reports it busy.
+            Try
+                SensorPort.Open()
+            Catch OpenEx As Exception When TypeOf OpenEx Is UnauthorizedAccessException OrElse TypeOf OpenEx Is System.IO.IOException
+                MessageBox.Show("Error: " & vbNewLine & OpenEx.Message)
+            End Try
 
             'Set the Button's text with the appropriate message (Connect or Disconnect) depending on the current mode
             If SensorPort.IsOpen Then
@@ -396,7 +401,8 @@ Public Class Main
             CalibrateToggle("Off")
         End If
 
-        If (PortExists(MyComPort)) And (SensorPort.IsOpen = True) Then
+        ' Closed even when the port is gone from the list (the sensor was unplugged), so that it can be opened again.
+        If SensorPort.IsOpen = True Then
             SensorPort.Close()
         End If
 

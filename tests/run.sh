@@ -12,4 +12,5 @@ if [ -z "${DISPLAY:-}" ]; then
     trayer --edge bottom >/dev/null 2>&1 &
     sleep 1
 fi
-bash "$root/stubs/start.sh" -- dotnet test "$root/tests/USBEye.Tests" "$@"
+# Without CAP_SYS_ADMIN, root too is refused a port that another program holds for its own use.
+setpriv --inh-caps=-sys_admin --bounding-set=-sys_admin bash "$root/stubs/start.sh" -- dotnet test "$root/tests/USBEye.Tests" "$@"

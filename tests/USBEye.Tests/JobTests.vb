@@ -98,6 +98,22 @@ Public Class JobTests
 
                 f.ConnectToolStripMenuItem.PerformClick()
                 Assert.True(f.SensorPort.IsOpen)
+
+                ' Unplugged while connected: the port is gone from the list, yet Disconnect closes it.
+                Const Unplugged As String = "/dev/unplugged-sensor"
+                File.Move(SensorPortName, Unplugged)
+                Try
+                    f.btnConnect.PerformClick()
+                Finally
+                    File.Move(Unplugged, SensorPortName)
+                End Try
+                Assert.False(f.SensorPort.IsOpen)
+
+                ' Another program holds the port: Connect says so and stays on "Connect".
+                WhilePortHeld(Sub() Assert.Equal("Error: " & vbNewLine & "Device or resource busy",
+                                                 AnswerMessageBox(Sub() f.btnConnect.PerformClick(), "OK")))
+                Assert.Equal("Connect", f.btnConnect.Text)
+                ConnectSensor(f)
             End Sub)
     End Sub
 

@@ -192,6 +192,27 @@ Friend Module Program
     End Sub
 
     <DllImport("libc")>
+    Private Function ioctl(fd As Integer, request As ULong, arg As IntPtr) As Integer
+    End Function
+
+    ''' <summary>
+    ''' Another program holds the sensor's port for its own use (TIOCEXCL) while the action runs.
+    ''' tests/run.sh drops CAP_SYS_ADMIN, without which root may open such a port all the same.
+    ''' </summary>
+    Public Sub WhilePortHeld(action As Action)
+        Const TIOCEXCL As ULong = &H540C, TIOCNXCL As ULong = &H540D
+        Using holder As New FileStream(SensorPortName, FileMode.Open, FileAccess.ReadWrite)
+            Dim fd = holder.SafeFileHandle.DangerousGetHandle().ToInt32()
+            Assert.Equal(0, ioctl(fd, TIOCEXCL, IntPtr.Zero))
+            Try
+                action()
+            Finally
+                ioctl(fd, TIOCNXCL, IntPtr.Zero)
+            End Try
+        End Using
+    End Sub
+
+    <DllImport("libc")>
     Private Function dup(fd As Integer) As Integer
     End Function
 

@@ -427,12 +427,14 @@ Public Class Main
             Try
 
                 ' DSR held means the sensor reports motion. While calibrating, the LED and tray
-                ' icon still follow the line, and only the alert actions are skipped.
+                ' icon still follow the line, and only the alert actions are skipped. Each change makes a
+                ' new icon, so the one it replaces is disposed.
+                Dim OldIcon As Icon = NotifyIcon1.Icon
                 If SensorPort.DsrHolding = True Then
                     MotionLEDVisible(MotionLED, True)
                     NotifyIcon1.Icon = My.Resources.Eye_red
 
-                    My.Resources.Eye_red.Dispose()
+                    OldIcon.Dispose()
 
                     If Calibrating = False Then
                         MotionDetected()
@@ -440,7 +442,7 @@ Public Class Main
                 Else
                     MotionLEDVisible(MotionLED, False)
                     NotifyIcon1.Icon = My.Resources.Eye_blue
-                    My.Resources.Eye_blue.Dispose()
+                    OldIcon.Dispose()
                 End If
 
                 Again = False
@@ -540,7 +542,7 @@ Public Class Main
     End Sub
 
     Private Sub NotifyIcon1_MouseClick(sender As Object, e As MouseEventArgs) Handles NotifyIcon1.MouseClick
-        If e.Clicks = MouseButtons.Right Then
+        If e.Button = MouseButtons.Right Then
             NotifyIcon1.ContextMenuStrip.Show()
         End If
     End Sub

@@ -9,9 +9,9 @@ Public Class Main
     Dim intFlash As Integer = 5
     Dim InTray As Boolean = False
     Dim Loaded As Boolean = False
-    Private Delegate Sub Main_FormClosingInvolker(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-    Private Delegate Sub MotionDetectedInvolker()
-    Private Delegate Sub MotionLEDVisibleInvolker(ByVal LEDName As ToolStripStatusLabel, ByVal State As Boolean)
+    Private Delegate Sub Main_FormClosingInvoker(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Delegate Sub MotionDetectedInvoker()
+    Private Delegate Sub MotionLEDVisibleInvoker(ByVal LEDName As ToolStripStatusLabel, ByVal State As Boolean)
 
 #Region " Form Load "
 
@@ -121,7 +121,7 @@ Public Class Main
 
     Private Sub MotionLEDVisible(ByVal LEDName As ToolStripStatusLabel, ByVal State As Boolean)
         If Me.InvokeRequired Then
-            Me.Invoke(New MotionLEDVisibleInvolker(AddressOf MotionLEDVisible), LEDName, State)
+            Me.Invoke(New MotionLEDVisibleInvoker(AddressOf MotionLEDVisible), LEDName, State)
         Else
             ' The system Control color blends the LED into the status strip, so off reads as
             ' hidden.
@@ -139,7 +139,7 @@ Public Class Main
 
     Private Sub MotionDetected()
         If Me.InvokeRequired Then
-            Me.Invoke(New MotionDetectedInvolker(AddressOf MotionDetected))
+            Me.Invoke(New MotionDetectedInvoker(AddressOf MotionDetected))
         Else
             ' Notification
             If chkNotificationsEnable.Checked = True And Pause = False Then
@@ -559,7 +559,7 @@ Public Class Main
     Private Sub Main_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         If Me.InvokeRequired Then
-            Me.Invoke(New Main_FormClosingInvolker(AddressOf Main_FormClosing), sender, e)
+            Me.Invoke(New Main_FormClosingInvoker(AddressOf Main_FormClosing), sender, e)
         Else
             'Save settings
             With My.Settings

@@ -184,7 +184,7 @@ Public Class Main
                     End If
                 End With
 
-                If IO.File.Exists(cmd.FileName.ToString) Then
+                If IO.File.Exists(cmd.FileName) Then
                     System.Diagnostics.Process.Start(cmd)
                 Else
                     MsgBox("Run Command:  File not found!", vbExclamation + vbOKOnly)
@@ -601,7 +601,7 @@ Public Class Main
         MyPorts = System.IO.Ports.SerialPort.GetPortNames()
         ' IndexOf returns -1 when the name is absent. The match is exact, so the name must be
         ' spelled as GetPortNames reports it.
-        Dim pos As String = Array.IndexOf(MyPorts, MyComPort)
+        Dim pos As Integer = Array.IndexOf(MyPorts, MyComPort)
 
         If pos = -1 Then
             Return False
